@@ -115,6 +115,13 @@ Partial Public Class Form1
 
     End Sub
 
+    ''' <summary>
+    ''' Rounds one municipality's wages down to full 1,000 EUR (§ 29 Abs. 3 GewStG).
+    ''' </summary>
+    Private Sub ALrunden(ByRef Arbeitslohn As Object)
+        Arbeitslohn = Int(CDbl(Arbeitslohn) / 1000) * 1000
+    End Sub
+
     Private Sub hinzurechnungA()
         Try
             leeren()
@@ -535,6 +542,15 @@ Partial Public Class Form1
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
         hinzurechnungA()
         Hinzu.Value = HinzuII.Value
+        TabC.SelectedIndex = 0
+    End Sub
+
+    ''' <summary>
+    ''' The reductions are recalculated before copying, as the add-backs are in Button2_Click.
+    ''' </summary>
+    Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
+        Kürzen()
+        GesKürzung.Value = Kürzung.Value
         TabC.SelectedIndex = 0
     End Sub
 

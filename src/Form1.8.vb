@@ -183,10 +183,10 @@ Partial Public Class Form1
 
         tk = CType(sender, ComboBox)
         ' Moving to index 5 never counts as a change, and no change is recorded while
-        ' comboindexalt still holds Nothing.
+        ' comboindexalt was never assigned. An old index of 0 is a real value and counts.
         If tk.SelectedIndex <> comboindexalt And tk.SelectedIndex <> 5 Then
 
-            If comboindexalt <> Nothing Then
+            If comboindexalt IsNot Nothing Then
                 datenänderung = True
                 fg.Visible = False
                 combo5.Visible = False

@@ -1,0 +1,36 @@
+''' <summary>Button3 "übernehmen", a combo change from index 0, and the help file.</summary>
+Public Class UebernehmenTests
+
+    <Fact>
+    Public Sub Button3_übernimmt_die_Kürzung()
+        MitFormular(
+            Sub(f)
+                ' K1 converted at 1.68 %: 1,680; K2E as entered.
+                f.K1.Value = 100000
+                f.K2E.Value = 500
+                f.Button3.PerformClick()
+                Assert.Equal(2180.0, f.GesKürzung.Value)
+                Assert.Equal(0, f.TabC.SelectedIndex)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Comboänderung_von_Index_0_gilt_als_Datenänderung()
+        MitFormular(
+            Sub(f)
+                f.TabC.SelectedIndex = 6
+                Application.DoEvents()
+                f.combo2.Focus()
+                f.combo2.SelectedIndex = 1
+                f.combo3.Focus()
+                Application.DoEvents()
+                Assert.True(CBool(Feld(f, "datenänderung")))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Build_legt_die_Hilfedatei_neben_das_Programm()
+        MitFormular(Sub(f) Assert.True(File.Exists(f.HelpProvider1.HelpNamespace)))
+    End Sub
+
+End Class
