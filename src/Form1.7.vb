@@ -232,8 +232,118 @@ Partial Public Class Form1
         Einkünfteübernehmen()
     End Sub
     Private Sub Einkünfteübernehmen()
-
+        Try
+            leeren()
+            Dim J As Integer = Val(Str(combo1.Text))
+            Dim Gewinn, Aufwand, Vortrag, Ertrag, Freigrenze, EBITDA, EBITDAVortrag, NeuerEBITDAVortrag As Double
+            Dim GewSt, GewStAufwand, Messbetrag, Gewerbeertrag, Verlustabzug, Freibetrag, Anteil As Double
+            ' View 3, columns 6 and 7: the partnership's profit. Row 7 is subtracted, as its
+            ' caption says.
+            Gewinn = Zelle(1, 6, "Jahresüberschuss", Jahresüberschuss.Value)
+            Gewinn = Gewinn + Zelle(2, 6, "+ Gehälter", Vergütung(Gesgehalt.Value, combo6))
+            Gewinn = Gewinn + Zelle(3, 6, "+ Miet- und Pachtzahlungen", Vergütung(GesMiete.Value, combo7))
+            Gewinn = Gewinn + Zelle(4, 6, "+ Darlehenszinsen", Vergütung(GesZinsen.Value, combo8))
+            Gewinn = Gewinn + Zelle(5, 6, "+ übrige Vergütungen an Gesellschafter", Vergütung(Gesübrige.Value, combo9))
+            Gewinn = Gewinn + Zelle(6, 6, "+ nicht abzugsfähige Betriebsausgaben", nabzBA.Value)
+            Gewinn = Gewinn - Zelle(7, 6, "- steuerfreie Erträge", stfrErträge.Value)
+            Gewinn = Gewinn + Zelle(8, 6, "+/- Bilanzkorrektur", Bilanzkorrektur.Value)
+            Gewinn = Gewinn + Zelle(9, 6, "+ Gewerbesteuer-Korrektur", KorrSteuern.Value)
+            Gewinn = Gewinn + Zelle(10, 6, "+/- Sonderbetriebsergebnis", SonderErgebnis.Value)
+            Gewinn = Gewinn + Zelle(11, 6, "+/- Ergebnis der Ergänzungsbilanzen", ErgBilErgebnis.Value)
+            Zelle(12, 6, "= maßgeblicher Gewinn", Gewinn)
+            fg(13, 6) = "Zinsschranke (§ 4h EStG)"
+            fg(13, 7) = ""
+            ' Before 2008 every figure of the Zinsschranke stays 0, and so does the result.
+            If J >= 2008 Then
+                Aufwand = Zinsaufwand.Value
+                Vortrag = Zinsvortrag.Value
+                Ertrag = Zinsertrag.Value
+                EBITDAVortrag = EBITDA_Vortrag.Value
+                Freigrenze = Zinsschranke_Freigrenze
+                EBITDA = Gewinn + Aufwand - Ertrag + Afa.Value
+            End If
+            ' hi2 is the Nettozinsaufwand, hi3 the verrechenbares EBITDA, hi4 the deductible
+            ' interest.
+            hi2 = Aufwand + Vortrag - Ertrag
+            hi3 = Math.Max(0, Zinsschranke_Quote * EBITDA) + EBITDAVortrag
+            If hi2 < Freigrenze Then
+                hi4 = Aufwand + Vortrag
+                NeuerEBITDAVortrag = EBITDAVortrag
+            Else
+                hi4 = Math.Min(Aufwand + Vortrag, Ertrag + hi3)
+                NeuerEBITDAVortrag = Math.Max(0, hi3 - hi2)
+            End If
+            zinsschranke = Aufwand + Vortrag - hi4
+            Zelle(14, 6, "Zinsaufwand", Aufwand)
+            Zelle(15, 6, "+ Zinsvortrag aus Vorjahren", Vortrag)
+            Zelle(16, 6, "- Zinserträge", Ertrag)
+            Zelle(17, 6, "= Nettozinsaufwand", hi2)
+            Zelle(18, 6, "Freigrenze", Freigrenze)
+            Zelle(19, 6, "steuerliches EBITDA", EBITDA)
+            Zelle(20, 6, "30 % des EBITDA", Math.Max(0, Zinsschranke_Quote * EBITDA))
+            Zelle(21, 6, "+ EBITDA-Vortrag", EBITDAVortrag)
+            Zelle(22, 6, "= verrechenbares EBITDA", hi3)
+            Zelle(23, 6, "abziehbare Zinsaufwendungen", hi4)
+            Zelle(24, 6, "neuer Zinsvortrag", zinsschranke)
+            Zelle(25, 6, "neuer EBITDA-Vortrag", NeuerEBITDAVortrag)
+            Zelle(26, 6, "+ nicht abziehbare Zinsen", zinsschranke)
+            Zelle(27, 6, "- Zinsvortrag aus Vorjahren", Vortrag)
+            Gewinn = Gewinn + zinsschranke - Vortrag
+            Zelle(28, 6, "= Gewinn vor Gewerbesteuer", Gewinn)
+            ' View 0, columns 4 and 5: the partnership's Gewerbesteuer.
+            Gewsteuer1.Gewsteuer(J, 1, Gewinn, Hebesatz.Value, 2, GewSt, Hinzu.Value, Messbetrag, Gewerbeertrag, GesKürzung.Value, Gewverlustvortrag.Value, Verlustabzug)
+            If J < 2008 Then
+                GewStAufwand = GewSt
+            End If
+            Freibetrag = Math.Max(0, Math.Min(GewStFreibetrag, Gewerbeertrag))
+            Zelle(30, 4, "Gewinn vor Gewerbesteuer", Gewinn)
+            Zelle(31, 4, "+ Hinzurechnungen (§ 8 GewStG)", Hinzu.Value)
+            Zelle(32, 4, "- Kürzungen (§ 9 GewStG)", GesKürzung.Value)
+            Zelle(33, 4, "= Gewerbeertrag vor Verlustabzug", Gewinn + Hinzu.Value - GesKürzung.Value)
+            Zelle(34, 4, "- Gewerbesteuer (bis 2007)", GewStAufwand)
+            Zelle(35, 4, "- Gewerbeverlust", Verlustabzug)
+            Zelle(36, 4, "= Gewerbeertrag, abgerundet", Gewerbeertrag)
+            Zelle(37, 4, "- Freibetrag", Freibetrag)
+            Zelle(38, 4, "= maßgeblicher Gewerbeertrag", Gewerbeertrag - Freibetrag)
+            Zelle(39, 4, "Steuermessbetrag", Messbetrag)
+            Zelle(40, 4, "Hebesatz in %", Hebesatz.Value)
+            Zelle(41, 4, "= Gewerbesteuer", GewSt)
+            Zelle(42, 4, "- Vorauszahlungen", GewStVz.Value)
+            Zelle(43, 4, "= Nachzahlung / Erstattung (-)", GewSt - GewStVz.Value)
+            Zelle(44, 4, "verbleibender Gewerbeverlust", Gewverlustvortrag.Value - Verlustabzug)
+            GesmessbetragFirma.Value = Zelle(45, 4, "Ihr Anteil am Messbetrag", Messbetrag * Beteiligung.Value / 100)
+            antGewSteuFirma.Value = Zelle(46, 4, "Ihr Anteil an der Gewerbesteuer", GewSt * Beteiligung.Value / 100)
+            ' View 3 again: from the profit to the partner's share.
+            Gewinn = Gewinn - Zelle(29, 6, "- Gewerbesteuer (bis 2007)", GewStAufwand)
+            Zelle(30, 6, "= steuerlicher Gewinn der Gesellschaft", Gewinn)
+            Gewinn = Gewinn - Zelle(31, 6, "- Vorabvergütungen und Sonderergebnisse", Gesgehalt.Value + GesMiete.Value + GesZinsen.Value + Gesübrige.Value + SonderErgebnis.Value + ErgBilErgebnis.Value)
+            Zelle(32, 6, "= Restgewinn", Gewinn)
+            Zelle(33, 6, "Ihre Beteiligung in %", Beteiligung.Value)
+            Anteil = Zelle(34, 6, "Ihr Anteil am Restgewinn", Gewinn * Beteiligung.Value / 100)
+            Anteil = Anteil + Zelle(35, 6, "+ Ihre Vergütungen", GesgehaltA.Value + GesMieteA.Value + GesZinsenA.Value + GesübrigeA.Value)
+            Anteil = Anteil + Zelle(36, 6, "+ Ihr Sonder- und Ergänzungsbilanzergebnis", SonderergebnisA.Value + ErgBilErgebnisA.Value)
+            GSEFirma.Value = Zelle(37, 6, "= Ihre Einkünfte aus dieser Gesellschaft", Anteil)
+        Catch
+            TTs.Text = fehlertext
+        End Try
     End Sub
+
+    ''' <summary>
+    ''' Writes a caption into column Spalte of fg and the amount beside it, and returns the amount.
+    ''' </summary>
+    Private Function Zelle(ByVal Zeile As Integer, ByVal Spalte As Integer, ByVal Text As String, ByVal Wert As Double) As Double
+        fg(Zeile, Spalte) = Text
+        fg(Zeile, Spalte + 1) = Format(Wert, "#,##0.00")
+        Return Wert
+    End Function
+
+    ''' <summary>
+    ''' A partner's remuneration is added back only where its combo says "ja" (booked as expense).
+    ''' </summary>
+    Private Function Vergütung(ByVal Betrag As Double, ByVal Gebucht As ComboBox) As Double
+        If Gebucht.SelectedIndex = 1 Then Return Betrag
+        Return 0
+    End Function
 
 
     ''' <summary>

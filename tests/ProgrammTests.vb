@@ -29,8 +29,8 @@ Public Class ProgrammTests
                 f.BetGSE.Value = 40
                 f.ToolStripButtonNeu.PerformClick()
                 Assert.Equal(12, f.combo1.SelectedIndex)
-                Assert.Equal(0.0, f.Jahresüberschuss.Value)
-                Assert.Equal(100.0, f.BetGSE.Value)
+                Assert.Equal(0.0, CDbl(f.Jahresüberschuss.Value))
+                Assert.Equal(100.0, CDbl(f.BetGSE.Value))
                 Assert.Equal(1, f.combo6.SelectedIndex)
             End Sub)
     End Sub
@@ -55,8 +55,8 @@ Public Class ProgrammTests
                 DialogSchließen()
                 f.ÖffnenToolStripMenuItem.PerformClick()
                 Assert.Equal(5, f.combo1.SelectedIndex)
-                Assert.Equal(123456.5, f.Jahresüberschuss.Value)
-                Assert.Equal(410.0, f.Hebesatz.Value)
+                Assert.Equal(123456.5, CDbl(f.Jahresüberschuss.Value))
+                Assert.Equal(410.0, CDbl(f.Hebesatz.Value))
                 Assert.Equal(1, f.combo2.SelectedIndex)
                 Assert.EndsWith(Datei, f.Text)
             End Sub)
@@ -78,11 +78,11 @@ Public Class ProgrammTests
                 f.AL1.Focus()
                 f.AL2.Focus()
                 Application.DoEvents()
-                Assert.Equal(30000.0, f.AL1.Value)
-                Assert.Equal(75.0, f.Proz1.Value)
-                Assert.Equal(0.0, f.Proz3.Value)
+                Assert.Equal(30000.0, CDbl(f.AL1.Value))
+                Assert.Equal(75.0, CDbl(f.Proz1.Value))
+                Assert.Equal(0.0, CDbl(f.Proz3.Value))
                 f.Button1.PerformClick()
-                Assert.Equal(375.0, f.Hebesatz.Value)
+                Assert.Equal(375.0, CDbl(f.Hebesatz.Value))
                 Assert.Equal(0, f.TabC.SelectedIndex)
             End Sub)
     End Sub
@@ -91,12 +91,13 @@ Public Class ProgrammTests
     Public Sub Hinzurechnung_über_dem_Freibetrag_und_Button2()
         MitFormular(
             Sub(f)
+                f.TabC.SelectedIndex = 3
                 ' 2016: 180,000 in full, less 100,000 Freibetrag, a quarter of 80,000; plus H8E.
                 f.H1.Value = 180000
                 f.H8E.Value = 1000
                 f.Button2.PerformClick()
-                Assert.Equal(20000.0, f.HinzuI.Value)
-                Assert.Equal(21000.0, f.Hinzu.Value)
+                Assert.Equal(20000.0, CDbl(f.HinzuI.Value))
+                Assert.Equal(21000.0, CDbl(f.Hinzu.Value))
                 Assert.Equal(0, f.TabC.SelectedIndex)
             End Sub)
     End Sub
@@ -111,13 +112,13 @@ Public Class ProgrammTests
                 ' 2007: the tax is its own expense: Ertrag 91,420 -> 91,400, less 24,500 = 66,900;
                 ' Staffel 1,200 on 48,000 + 5 % of 18,900 = 2,145; tax 8,580.
                 f.combo1.SelectedIndex = 3
-                Assert.Equal(22855.0, f.GSE.Value)
-                Assert.Equal(536.25, f.GSEMessbetrag.Value)
-                Assert.Equal(2145.0, f.antGewSteu.Value)
+                Assert.Equal(22855.0, CDbl(f.GSE.Value))
+                Assert.Equal(536.25, CDbl(f.GSEMessbetrag.Value))
+                Assert.Equal(2145.0, CDbl(f.antGewSteu.Value))
                 ' 2016: 75,500 * 3.5 % = 2,642.50, tax 10,570; the share of the profit before tax.
                 f.combo1.SelectedIndex = 12
-                Assert.Equal(25000.0, f.GSE.Value)
-                Assert.Equal(2642.5, f.antGewSteu.Value)
+                Assert.Equal(25000.0, CDbl(f.GSE.Value))
+                Assert.Equal(2642.5, CDbl(f.antGewSteu.Value))
             End Sub)
     End Sub
 

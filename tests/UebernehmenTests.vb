@@ -5,11 +5,12 @@ Public Class UebernehmenTests
     Public Sub Button3_übernimmt_die_Kürzung()
         MitFormular(
             Sub(f)
+                f.TabC.SelectedIndex = 4
                 ' K1 converted at 1.68 %: 1,680; K2E as entered.
                 f.K1.Value = 100000
                 f.K2E.Value = 500
                 f.Button3.PerformClick()
-                Assert.Equal(2180.0, f.GesKürzung.Value)
+                Assert.Equal(2180.0, CDbl(f.GesKürzung.Value))
                 Assert.Equal(0, f.TabC.SelectedIndex)
             End Sub)
     End Sub
