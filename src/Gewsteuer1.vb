@@ -1,6 +1,5 @@
 Public Module Gewsteuer1
 
-    Private Const Freibetrag As Double = 24500
     Private Const Staffelstufe As Double = 12000
 
     ''' <summary>
@@ -24,7 +23,7 @@ Public Module Gewsteuer1
             End If
             Gewerbeertrag = Int((Ertrag - Verlustabzug) / 100) * 100
             If Rechtsform = 1 Then
-                Messbetrag = Messbetragberechnen(Jahr, Math.Max(0, Gewerbeertrag - Freibetrag))
+                Messbetrag = Messbetragberechnen(Jahr, Math.Max(0, Gewerbeertrag - GewStFreibetrag))
             Else
                 Messbetrag = Math.Max(0, Gewerbeertrag) * IIf(Jahr < 2008, 0.05, 0.035)
             End If

@@ -44,17 +44,19 @@ Friend Module Formtest
     End Property
 
     ''' <summary>
-    ''' Closes the next modal dialog from a timer tick: a file dialog is confirmed with Enter, any
-    ''' other form (the print preview) is closed.
+    ''' Closes the next modal dialog from a timer tick: the print preview is closed, a file dialog is
+    ''' confirmed with its accept button.
     ''' </summary>
     Friend Sub DialogSchließen()
-        Dim Uhr As New System.Windows.Forms.Timer With {.Interval = 700}
+        Dim Uhr As New System.Windows.Forms.Timer With {.Interval = 300}
         AddHandler Uhr.Tick,
             Sub()
-                Uhr.Stop()
-                Dim Dialog As Form = Form.ActiveForm
-                If TypeOf Dialog Is PrintPreviewDialog Then Dialog.Close() Else SendKeys.Send("{ENTER}")
-                Uhr.Dispose()
+                For Each Dialog As Form In Application.OpenForms
+                    If TypeOf Dialog Is Form1 OrElse Not Dialog.Visible Then Continue For
+                    Uhr.Dispose()
+                    If TypeOf Dialog Is PrintPreviewDialog Then Dialog.Close() Else Dialog.AcceptButton.PerformClick()
+                    Exit For
+                Next
             End Sub
         Uhr.Start()
     End Sub

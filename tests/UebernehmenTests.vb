@@ -31,7 +31,9 @@ Public Class UebernehmenTests
 
     <Fact>
     Public Sub Build_legt_die_Hilfedatei_neben_das_Programm()
-        MitFormular(Sub(f) Assert.True(File.Exists(f.HelpProvider1.HelpNamespace)))
+        Dim Programmordner = Path.GetDirectoryName(New Uri(GetType(Form1).Assembly.CodeBase).LocalPath)
+        MitFormular(Sub(f) Assert.EndsWith("\Firmensteuern.chm", f.HelpProvider1.HelpNamespace))
+        Assert.True(File.Exists(Path.Combine(Programmordner, "Firmensteuern.chm")))
     End Sub
 
 End Class
