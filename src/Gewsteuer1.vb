@@ -16,11 +16,8 @@ Public Module Gewsteuer1
             Vorher = Gewerbesteuer
             Ertrag = Gewinn + Hinzurechnungen - Kürzungen
             If Jahr < 2008 Then Ertrag = Ertrag - Gewerbesteuer
-            ' § 10a GewStG: fully up to 1,000,000, 60 % of the Ertrag above that.
-            Verlustabzug = 0
-            If Ertrag > 0 Then
-                Verlustabzug = Math.Min(Math.Abs(Verlustvortrag), Math.Min(Ertrag, 1000000) + 0.6 * Math.Max(0, Ertrag - 1000000))
-            End If
+            ' § 10a GewStG takes the loss as § 10d EStG does: fully up to 1,000,000, 60 % above.
+            Verlustabzug = Verlustvortragsabzug(Ertrag, Math.Abs(Verlustvortrag), False)
             Gewerbeertrag = Int((Ertrag - Verlustabzug) / 100) * 100
             If Rechtsform = 1 Then
                 Messbetrag = Messbetragberechnen(Jahr, Math.Max(0, Gewerbeertrag - GewStFreibetrag))
