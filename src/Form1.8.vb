@@ -7,9 +7,9 @@ Partial Public Class Form1
     Private Sub Ergebnisdarstellung()
         Try
             Dim i As Integer
-            ' Heights reset from row 2 on; each view below then hides the rows it does not show by
+            ' Heights reset from row 1 on; each view below then hides the rows it does not show by
             ' setting their height to 0.
-            For i = 2 To fg.Rows.Count - 1
+            For i = 1 To fg.Rows.Count - 1
                 fg.Rows(i).Height = 20
             Next
             ' View 0 shows rows 30 to 46 in columns 4 and 5.

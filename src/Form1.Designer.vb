@@ -1188,7 +1188,7 @@ Partial Class Form1
         Me.fg.Cols.Count = 8
         Me.fg.Rows.Fixed = 1
         Me.fg.Cols.Fixed = 1
-        Me.fg.Cols(0).Width = 20
+        Me.fg.Cols(0).Width = 14
         Me.EG.Rows.Count = 103
         Me.EG.Cols.Count = 3
         Me.EG.Visible = False

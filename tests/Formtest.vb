@@ -44,17 +44,17 @@ Friend Module Formtest
     End Property
 
     ''' <summary>
-    ''' Closes the next modal dialog from a timer tick: the print preview is closed, a file dialog is
-    ''' confirmed with its accept button.
+    ''' Closes the next modal dialog from a timer tick: the print preview is closed, a file dialog or
+    ''' message box is confirmed with its accept button, or left with its cancel button.
     ''' </summary>
-    Friend Sub DialogSchließen()
+    Friend Sub DialogSchließen(Optional Abbrechen As Boolean = False)
         Dim Uhr As New System.Windows.Forms.Timer With {.Interval = 300}
         AddHandler Uhr.Tick,
             Sub()
                 For Each Dialog As Form In Application.OpenForms
                     If TypeOf Dialog Is Form1 OrElse Not Dialog.Visible Then Continue For
                     Uhr.Dispose()
-                    If TypeOf Dialog Is PrintPreviewDialog Then Dialog.Close() Else Dialog.AcceptButton.PerformClick()
+                    If TypeOf Dialog Is PrintPreviewDialog Then Dialog.Close() Else CType(If(Abbrechen, Dialog.CancelButton, Dialog.AcceptButton), IButtonControl).PerformClick()
                     Exit For
                 Next
             End Sub
