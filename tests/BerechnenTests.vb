@@ -276,4 +276,26 @@ Public Class BerechnenTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Ansichten_1_und_3_zeigen_Zeile_1_und_Ansicht_4_passt_ins_Raster()
+        MitFormular(
+            Sub(f)
+                f.Jahresüberschuss.Value = 200000
+                f.Gesgehalt.Value = 60000
+                f.GesgehaltA.Value = 30000
+                f.Beteiligung.Value = 50
+                f.Hebesatz.Value = 400
+                Rechnen(f)
+                f.combo5.SelectedIndex = 1
+                Assert.True(f.fg.Rows(1).Height > 0)
+                Assert.Equal(B(f.GSEFirma.Value), Zelle(f, 1, 2))
+                f.combo5.SelectedIndex = 3
+                Assert.True(f.fg.Rows(1).Height > 0)
+                Assert.Equal(B(200000), Zelle(f, 1, 7))
+                f.combo5.SelectedIndex = 4
+                Application.DoEvents()
+                Assert.False(f.fg.HorizontalScroll.Visible)
+            End Sub)
+    End Sub
+
 End Class

@@ -1,6 +1,7 @@
 ''' <summary>
 ''' The program's jobs through Form1 as the program joins them: start, Neu, save and open,
-''' Zerlegung, Hinzurechnung, the other businesses' trade tax, print preview and the exports.
+''' closing, Bearbeiten, Zerlegung, Hinzurechnung, the other businesses' trade tax, print preview
+''' and the exports. Bearbeiten needs a window manager: SendKeys reaches the focused field only there.
 ''' </summary>
 Public Class ProgrammTests
 
@@ -61,6 +62,50 @@ Public Class ProgrammTests
                 Assert.EndsWith(Datei, f.Text)
             End Sub)
         File.Delete(Datei)
+    End Sub
+
+    <Fact>
+    Public Sub Schließen_fragt_nach_dem_Speichern()
+        Dim Datei = Temporär(".GWB")
+        MitFormular(
+            Sub(f)
+                Feld(f, "datenänderung") = True
+                DialogSchließen(Abbrechen:=True)
+                f.Close()
+                Assert.True(f.Visible)
+                Feld(f, "Dateiname") = Datei
+                DialogSchließen()
+                f.Close()
+                Assert.True(File.Exists(Datei))
+                Assert.False(f.Visible)
+            End Sub)
+        File.Delete(Datei)
+    End Sub
+
+    Private Shared Sub Warten()
+        For i = 1 To 20
+            Threading.Thread.Sleep(20)
+            Application.DoEvents()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Bearbeiten_kopiert_und_fügt_ein_und_Enter_geht_zum_nächsten_Feld()
+        MitFormular(
+            Sub(f)
+                f.Activate()
+                f.Jahresüberschuss.Text = "12345"
+                f.Jahresüberschuss.Focus()
+                f.KopierenToolStripMenuItem.PerformClick()
+                Warten()
+                f.nabzBA.Focus()
+                f.EinfügenToolStripMenuItem.PerformClick()
+                Warten()
+                Assert.Equal("12345", f.nabzBA.Text)
+                SendKeys.Send("{ENTER}")
+                Warten()
+                Assert.False(f.nabzBA.Focused)
+            End Sub)
     End Sub
 
     <Fact>
