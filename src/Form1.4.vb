@@ -156,7 +156,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Asks about saving only when datenänderung is set. Cancel keeps the window open. No ends the
     ''' program at once through End, so nothing else in the closing sequence runs. Yes saves first
-    ''' and keeps the window open if the save dialog was cancelled.
+    ''' and keeps the window open if the save dialog was cancelled or the write failed.
     ''' </summary>
     Private Sub Form1_formclosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim antwort
@@ -215,7 +215,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Always asks for a file name. On success the chosen file becomes the current one and the data
-    ''' count as saved. If the user cancels, only abbruch is set and nothing is written.
+    ''' count as saved. If the user cancels or the write fails, only abbruch is set.
     ''' </summary>
     Private Sub speichernunter()
         Try
@@ -248,6 +248,8 @@ Partial Public Class Form1
             Else : abbruch = True
             End If
         Catch : TTs.Text = fehlertext
+            ' A failed write counts as not saved, so the closing handler keeps the window open.
+            abbruch = True
         End Try
     End Sub
 
@@ -269,6 +271,9 @@ Partial Public Class Form1
                 SaveFileDialog1.FileName = Dateiname
 
                 EG.SaveGrid(SaveFileDialog1.FileName, FileFormatEnum.TextComma, FileFlags.AsDisplayed)
+                ' As in speichernunter: the data count as saved and the window may close.
+                datenänderung = False
+                abbruch = False
 
             Else
                 ' Clears a leftover name so the dialog opens with an empty name field.
@@ -278,6 +283,7 @@ Partial Public Class Form1
 
             End If
         Catch : TTs.Text = fehlertext
+            abbruch = True
         End Try
     End Sub
 

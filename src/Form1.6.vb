@@ -438,6 +438,9 @@ Partial Public Class Form1
             ElseIf Val(Str(combo1.Text)) <= 2008 Then
                 rb3.Enabled = False
                 rb4.Enabled = False
+                ' Neither can be chosen before 2008; rb3 is checked, as neu does, so rb4 from 2008
+                ' is not kept.
+                rb3.Checked = True
                 Zinsvortrag.Value = 0
                 EBITDA_Vortrag.Value = 0
             End If

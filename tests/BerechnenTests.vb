@@ -131,6 +131,10 @@ Public Class BerechnenTests
                 f.combo5.SelectedIndex = 3
                 Assert.True(f.fg.Rows(26).Height > 0)
                 Assert.Equal(0, f.fg.Rows(38).Height)
+                ' 2008 checks the EBITDA-Vortrag; a year before 2008 goes back to the Zinsvortrag.
+                f.combo1.SelectedIndex = 4
+                f.combo1.SelectedIndex = 3
+                Assert.True(f.rb3.Checked)
             End Sub)
     End Sub
 

@@ -45,15 +45,19 @@ Friend Module Formtest
 
     ''' <summary>
     ''' Closes the next modal dialog from a timer tick: the print preview is closed, a file dialog or
-    ''' message box is confirmed with its accept button, or left with its cancel button.
+    ''' message box is confirmed with its accept button, or left with its cancel button. Anzahl
+    ''' dialogs that open one after the other are closed so; Name is typed into a file dialog.
     ''' </summary>
-    Friend Sub DialogSchließen(Optional Abbrechen As Boolean = False)
+    Friend Sub DialogSchließen(Optional Abbrechen As Boolean = False, Optional Anzahl As Integer = 1, Optional Name As String = Nothing)
         Dim Uhr As New System.Windows.Forms.Timer With {.Interval = 300}
         AddHandler Uhr.Tick,
             Sub()
                 For Each Dialog As Form In Application.OpenForms
                     If TypeOf Dialog Is Form1 OrElse Not Dialog.Visible Then Continue For
-                    Uhr.Dispose()
+                    Anzahl -= 1
+                    If Anzahl = 0 Then Uhr.Dispose()
+                    Dim Namenfeld = Dialog.Controls.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                    If Name IsNot Nothing AndAlso Namenfeld IsNot Nothing Then Namenfeld.Text = Name
                     If TypeOf Dialog Is PrintPreviewDialog Then Dialog.Close() Else CType(If(Abbrechen, Dialog.CancelButton, Dialog.AcceptButton), IButtonControl).PerformClick()
                     Exit For
                 Next

@@ -73,6 +73,21 @@ Public Class ProgrammTests
                 DialogSchließen(Abbrechen:=True)
                 f.Close()
                 Assert.True(f.Visible)
+                ' A write that fails keeps the window open: to a known file, and after the save dialog.
+                Dim Unschreibbar = Path.Combine(Path.GetTempPath(), New String("x"c, 300) & ".GWB")
+                Feld(f, "Dateiname") = Unschreibbar
+                DialogSchließen()
+                f.Close()
+                Assert.True(f.Visible)
+                ' A save that goes through lets the next close go ahead again.
+                Feld(f, "Dateiname") = Datei
+                f.ToolStripButtonSpeichern.PerformClick()
+                Feld(f, "Dateiname") = ""
+                Feld(f, "datenänderung") = True
+                DialogSchließen(Anzahl:=2, Name:=Unschreibbar)
+                f.Close()
+                Assert.True(f.Visible)
+                File.Delete(Datei)
                 Feld(f, "Dateiname") = Datei
                 DialogSchließen()
                 f.Close()
