@@ -134,7 +134,7 @@ Partial Public Class Form1
         Call Ergebnisdarstellung()
     End Sub
 
-    Private Sub TextBox_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles Hebesatz.Leave, Gewverlustvortrag.Leave, GesKürzung.Leave, Jahresüberschuss.Leave, GesZinsen.Leave, GesMiete.Leave, Gesgehalt.Leave, GewStVz.Leave, GewStab2008.Leave, GewStbis2007.Leave, H1.Leave, Zinsfreibetrag.Leave, H7E.Leave, H6E.Leave, H5E.Leave, H4E.Leave, H3E.Leave, H2E.Leave, H1E.Leave, H7.Leave, H6.Leave, H5.Leave, H4.Leave, H3.Leave, H2.Leave, sonstigeHinzu.Leave, H8E.Leave, K5.Leave, K1E.Leave, K8E.Leave, K7E.Leave, K5E.Leave, K4E.Leave, K3E.Leave, K2E.Leave, K1.Leave, Hebsatzzerlegung.Leave, HS1.Leave, VZ6.Leave, AL6.Leave, VZ5.Leave, VZ4.Leave, VZ3.Leave, VZ2.Leave, VZ1.Leave, AL5.Leave, AL4.Leave, AL3.Leave, AL2.Leave, AL1.Leave, HS5.Leave, HS4.Leave, HS3.Leave, HS2.Leave, Afa.Leave, Zinsaufwand.Leave, Zinsertrag.Leave, Kürzung.Leave, EstVErlustvortrag.Leave, Zinsenübrige.Leave, WKübrigeKSO.Leave, übrigeKSO.Leave, WKDiv.Leave, DivÜbrige.Leave, WKübrigeZinsen.Leave, Progeinkommen.Leave, Beteiligung.Leave, GesZinsenA.Leave, GesMieteA.Leave, GesgehaltA.Leave, ErgBilErgebnisA.Leave, SonderergebnisA.Leave, ErgBilErgebnis.Leave, SonderErgebnis.Leave, GesübrigeA.Leave, Gesübrige.Leave, BetGSE.Leave, HebsatzGSE.Leave, GewKorrektur.Leave, GSEvorGewSt.Leave
+    Private Sub TextBox_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles Hebesatz.Leave, Gewverlustvortrag.Leave, GesKürzung.Leave, Jahresüberschuss.Leave, GesZinsen.Leave, GesMiete.Leave, Gesgehalt.Leave, GewStVz.Leave, GewStab2008.Leave, GewStbis2007.Leave, H1.Leave, Zinsfreibetrag.Leave, H7E.Leave, H6E.Leave, H5E.Leave, H4E.Leave, H3E.Leave, H2E.Leave, H1E.Leave, H7.Leave, H6.Leave, H5.Leave, H4.Leave, H3.Leave, H2.Leave, sonstigeHinzu.Leave, H8E.Leave, K5.Leave, K1E.Leave, K8E.Leave, K7E.Leave, K5E.Leave, K4E.Leave, K3E.Leave, K2E.Leave, K1.Leave, Hebesatzzerlegung.Leave, HS1.Leave, VZ6.Leave, AL6.Leave, VZ5.Leave, VZ4.Leave, VZ3.Leave, VZ2.Leave, VZ1.Leave, AL5.Leave, AL4.Leave, AL3.Leave, AL2.Leave, AL1.Leave, HS5.Leave, HS4.Leave, HS3.Leave, HS2.Leave, Afa.Leave, Zinsaufwand.Leave, Zinsertrag.Leave, Kürzung.Leave, EstVerlustvortrag.Leave, Zinsenübrige.Leave, WKübrigeKSO.Leave, übrigeKSO.Leave, WKDiv.Leave, DivÜbrige.Leave, WKübrigeZinsen.Leave, Progeinkommen.Leave, Beteiligung.Leave, GesZinsenA.Leave, GesMieteA.Leave, GesgehaltA.Leave, ErgBilErgebnisA.Leave, SonderergebnisA.Leave, ErgBilErgebnis.Leave, SonderErgebnis.Leave, GesübrigeA.Leave, Gesübrige.Leave, BetGSE.Leave, HebesatzGSE.Leave, GewKorrektur.Leave, GSEvorGewSt.Leave
         Try
             tb = CType(sender, TextBox)
 
@@ -162,7 +162,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub TextBox_gotfocus(ByVal sender As Object, ByVal e As EventArgs) Handles Hebesatz.GotFocus, Gewverlustvortrag.GotFocus, GesKürzung.GotFocus, Jahresüberschuss.GotFocus, GesZinsen.GotFocus, GesMiete.GotFocus, Gesgehalt.GotFocus, GewStVz.GotFocus, GewStab2008.GotFocus, GewStbis2007.GotFocus, H1.GotFocus, Zinsfreibetrag.GotFocus, H7E.GotFocus, H6E.GotFocus, H5E.GotFocus, H4E.GotFocus, H3E.GotFocus, H2E.GotFocus, H1E.GotFocus, H7.GotFocus, H6.GotFocus, H5.GotFocus, H4.GotFocus, H3.GotFocus, H2.GotFocus, sonstigeHinzu.GotFocus, H8E.GotFocus, K5.GotFocus, K1E.GotFocus, K8E.GotFocus, K7E.GotFocus, K5E.GotFocus, K4E.GotFocus, K3E.GotFocus, K2E.GotFocus, K1.GotFocus, Hebsatzzerlegung.GotFocus, HS1.GotFocus, VZ6.GotFocus, AL6.GotFocus, VZ5.GotFocus, VZ4.GotFocus, VZ3.GotFocus, VZ2.GotFocus, VZ1.GotFocus, AL5.GotFocus, AL4.GotFocus, AL3.GotFocus, AL2.GotFocus, AL1.GotFocus, HS5.GotFocus, HS4.GotFocus, HS3.GotFocus, HS2.GotFocus, Afa.GotFocus, Zinsaufwand.GotFocus, Zinsertrag.GotFocus, Kürzung.GotFocus, EstVErlustvortrag.GotFocus, Zinsenübrige.GotFocus, WKübrigeKSO.GotFocus, übrigeKSO.GotFocus, WKDiv.GotFocus, DivÜbrige.GotFocus, WKübrigeZinsen.GotFocus, Progeinkommen.GotFocus, Beteiligung.GotFocus, GesZinsenA.GotFocus, GesMieteA.GotFocus, GesgehaltA.GotFocus, ErgBilErgebnisA.GotFocus, SonderergebnisA.GotFocus, ErgBilErgebnis.GotFocus, SonderErgebnis.GotFocus, GesübrigeA.GotFocus, Gesübrige.GotFocus
+    Private Sub TextBox_gotfocus(ByVal sender As Object, ByVal e As EventArgs) Handles Hebesatz.GotFocus, Gewverlustvortrag.GotFocus, GesKürzung.GotFocus, Jahresüberschuss.GotFocus, GesZinsen.GotFocus, GesMiete.GotFocus, Gesgehalt.GotFocus, GewStVz.GotFocus, GewStab2008.GotFocus, GewStbis2007.GotFocus, H1.GotFocus, Zinsfreibetrag.GotFocus, H7E.GotFocus, H6E.GotFocus, H5E.GotFocus, H4E.GotFocus, H3E.GotFocus, H2E.GotFocus, H1E.GotFocus, H7.GotFocus, H6.GotFocus, H5.GotFocus, H4.GotFocus, H3.GotFocus, H2.GotFocus, sonstigeHinzu.GotFocus, H8E.GotFocus, K5.GotFocus, K1E.GotFocus, K8E.GotFocus, K7E.GotFocus, K5E.GotFocus, K4E.GotFocus, K3E.GotFocus, K2E.GotFocus, K1.GotFocus, Hebesatzzerlegung.GotFocus, HS1.GotFocus, VZ6.GotFocus, AL6.GotFocus, VZ5.GotFocus, VZ4.GotFocus, VZ3.GotFocus, VZ2.GotFocus, VZ1.GotFocus, AL5.GotFocus, AL4.GotFocus, AL3.GotFocus, AL2.GotFocus, AL1.GotFocus, HS5.GotFocus, HS4.GotFocus, HS3.GotFocus, HS2.GotFocus, Afa.GotFocus, Zinsaufwand.GotFocus, Zinsertrag.GotFocus, Kürzung.GotFocus, EstVerlustvortrag.GotFocus, Zinsenübrige.GotFocus, WKübrigeKSO.GotFocus, übrigeKSO.GotFocus, WKDiv.GotFocus, DivÜbrige.GotFocus, WKübrigeZinsen.GotFocus, Progeinkommen.GotFocus, Beteiligung.GotFocus, GesZinsenA.GotFocus, GesMieteA.GotFocus, GesgehaltA.GotFocus, ErgBilErgebnisA.GotFocus, SonderergebnisA.GotFocus, ErgBilErgebnis.GotFocus, SonderErgebnis.GotFocus, GesübrigeA.GotFocus, Gesübrige.GotFocus
         ' One shared wertalt serves all boxes, which works only because a box's GotFocus always
         ' comes before its own Leave.
         tb = CType(sender, TextBox)
@@ -245,7 +245,7 @@ Partial Public Class Form1
             ' Year comes from combo1. For years before 2008 the trade tax is deducted from the
             ' profit before the share is taken; from 2008 it is not. Example: GSEvorGewSt 100000,
             ' GewStSatz 14000, BetGSE 25 gives 21500 before 2008 and 25000 from 2008.
-            Call Gewsteuer1.Gewsteuer(Val(Str(combo1.Text)), 1, GSEBasis, HebsatzGSE.Value, 2, GewStSatz, 0, GSEMessbetragwert, GSEBetrag, 0, 0, 0)
+            Call Gewsteuer1.Gewsteuer(Val(Str(combo1.Text)), 1, GSEBasis, HebesatzGSE.Value, 2, GewStSatz, 0, GSEMessbetragwert, GSEBetrag, 0, 0, 0)
             If CDbl(combo1.Text) < 2008 Then
                 GSE.Value = ((GSEvorGewSt.Value - GewStSatz) * BetGSE.Value) / 100
             Else
@@ -272,14 +272,14 @@ Partial Public Class Form1
             Case 0
                 GSEvorGewSt.ReadOnly = False
                 GewKorrektur.ReadOnly = False
-                HebsatzGSE.ReadOnly = False
+                HebesatzGSE.ReadOnly = False
                 BetGSE.ReadOnly = False
                 GSE.ReadOnly = True
                 GSEMessbetrag.ReadOnly = True
                 antGewSteu.ReadOnly = True
                 GSEvorGewSt.Enabled = True
                 GewKorrektur.Enabled = True
-                HebsatzGSE.Enabled = True
+                HebesatzGSE.Enabled = True
                 BetGSE.Enabled = True
                 GSE.Enabled = False
                 GSEMessbetrag.Enabled = False
@@ -287,14 +287,14 @@ Partial Public Class Form1
             Case 1
                 GSEvorGewSt.ReadOnly = True
                 GewKorrektur.ReadOnly = True
-                HebsatzGSE.ReadOnly = True
+                HebesatzGSE.ReadOnly = True
                 BetGSE.ReadOnly = True
                 GSE.ReadOnly = False
                 GSEMessbetrag.ReadOnly = False
                 antGewSteu.ReadOnly = False
                 GSEvorGewSt.Enabled = False
                 GewKorrektur.Enabled = False
-                HebsatzGSE.Enabled = False
+                HebesatzGSE.Enabled = False
                 BetGSE.Enabled = False
                 GSE.Enabled = True
                 GSEMessbetrag.Enabled = True
@@ -303,7 +303,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Export_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Export.Click
+    Private Sub ToolStripPDF_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripPDF.Click
         Try
 
             Dim Z As Integer

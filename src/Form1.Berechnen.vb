@@ -81,7 +81,7 @@ Partial Public Class Form1
         ' § 10d: the Verlustvortrag with the 60 % limit; the Verlustrücktrag (the next year's
         ' loss) up to the positive Summe and MaxVerlustrücktrag. A negative Summe adds to the
         ' Verlustvortrag that remains.
-        Verlust = Math.Abs(EstVErlustvortrag.Value)
+        Verlust = Math.Abs(EstVerlustvortrag.Value)
         MaxVerlustrücktrag = Verlustrücktragsgrenze(J, Splitting)
         If Vortrag Then
             Abzug = Verlustvortragsabzug(Summe, Verlust, Splitting)

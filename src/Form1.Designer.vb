@@ -10,7 +10,7 @@ Partial Class Form1
     Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
   Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
-  Friend WithEvents fff As System.Windows.Forms.StatusStrip
+  Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
   Friend WithEvents TTs As System.Windows.Forms.ToolStripStatusLabel
   Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
   Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
@@ -18,12 +18,12 @@ Partial Class Form1
   Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
   Friend WithEvents ToolStripButtonSpeichern As System.Windows.Forms.ToolStripButton
   Friend WithEvents Berechnen As System.Windows.Forms.ToolStripButton
-  Friend WithEvents p As System.Windows.Forms.ToolStripButton
+  Friend WithEvents ToolStripButtonDrucken As System.Windows.Forms.ToolStripButton
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents SpeichernUnterToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SpeichernUnterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents RückgängigToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BearbeitenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
   Friend WithEvents BeendenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -31,7 +31,7 @@ Partial Class Form1
   Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
   Friend WithEvents ÖffnenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
   Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
-  Friend WithEvents SpeichernUnterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+  Friend WithEvents SpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
   Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
   Friend WithEvents TabC As System.Windows.Forms.TabControl
   Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
@@ -70,8 +70,8 @@ Partial Class Form1
         Me.ToolStripMenuItem1 = New ToolStripMenuItem()
         Me.NeuToolStripMenuItem = New ToolStripMenuItem()
         Me.ÖffnenToolStripMenuItem = New ToolStripMenuItem()
+        Me.SpeichernToolStripMenuItem = New ToolStripMenuItem()
         Me.SpeichernUnterToolStripMenuItem = New ToolStripMenuItem()
-        Me.SpeichernUnterToolStripMenuItem1 = New ToolStripMenuItem()
         Me.ToolStripSeparator1 = New ToolStripSeparator()
         Me.DruckenToolStripMenuItem = New ToolStripMenuItem()
         Me.ToolStripSeparator2 = New ToolStripSeparator()
@@ -88,10 +88,10 @@ Partial Class Form1
         Me.ToolStripButtonSpeichern = New ToolStripButton()
         Me.ToolStripSeparator3 = New ToolStripSeparator()
         Me.Berechnen = New ToolStripButton()
-        Me.p = New ToolStripButton()
-        Me.Export = New ToolStripButton()
+        Me.ToolStripButtonDrucken = New ToolStripButton()
+        Me.ToolStripPDF = New ToolStripButton()
         Me.ToolStripExcel = New ToolStripButton()
-        Me.fff = New StatusStrip()
+        Me.StatusStrip1 = New StatusStrip()
         Me.TTs = New ToolStripStatusLabel()
         Me.ToolStripStatusLabel1 = New ToolStripStatusLabel()
         Me.TabC = New TabControl()
@@ -283,7 +283,7 @@ Partial Class Form1
         Me.Proz6 = New C1.Win.C1Input.C1TextBox()
         Me.VZ6 = New C1.Win.C1Input.C1TextBox()
         Me.Label80 = New Label()
-        Me.Hebsatzzerlegung = New C1.Win.C1Input.C1TextBox()
+        Me.Hebesatzzerlegung = New C1.Win.C1Input.C1TextBox()
         Me.Button1 = New Button()
         Me.Gewerbebetrieb = New GroupBox()
         Me.Label91 = New Label()
@@ -300,7 +300,7 @@ Partial Class Form1
         Me.Label96 = New Label()
         Me.GewKorrektur = New C1.Win.C1Input.C1TextBox()
         Me.Label95 = New Label()
-        Me.HebsatzGSE = New C1.Win.C1Input.C1TextBox()
+        Me.HebesatzGSE = New C1.Win.C1Input.C1TextBox()
         Me.Label93 = New Label()
         Me.BetGSE = New C1.Win.C1Input.C1TextBox()
         Me.Label94 = New Label()
@@ -318,7 +318,7 @@ Partial Class Form1
         Me.Label87 = New Label()
         Me.combo4 = New ComboBox()
         Me.Combo11 = New ComboBox()
-        Me.EstVErlustvortrag = New C1.Win.C1Input.C1TextBox()
+        Me.EstVerlustvortrag = New C1.Win.C1Input.C1TextBox()
         Me.GroupBox7 = New GroupBox()
         Me.Label15 = New Label()
         Me.LuF = New C1.Win.C1Input.C1TextBox()
@@ -364,16 +364,16 @@ Partial Class Form1
         Me.C1XLBook1 = New C1.C1Excel.C1XLBook()
         Me.MenuStrip1.SuspendLayout()
         Me.ToolStrip1.SuspendLayout()
-        Me.fff.SuspendLayout()
+        Me.StatusStrip1.SuspendLayout()
         Me.TabC.SuspendLayout()
         Me.SuspendLayout()
         Me.MenuStrip1.Items.AddRange(New ToolStripItem() {Me.ToolStripMenuItem1, Me.BearbeitenToolStripMenuItem, Me.ToolStripMenuItem2})
-        Me.ToolStripMenuItem1.DropDownItems.AddRange(New ToolStripItem() {Me.NeuToolStripMenuItem, Me.ÖffnenToolStripMenuItem, Me.SpeichernUnterToolStripMenuItem, Me.SpeichernUnterToolStripMenuItem1, Me.ToolStripSeparator1, Me.DruckenToolStripMenuItem, Me.ToolStripSeparator2, Me.BeendenToolStripMenuItem})
+        Me.ToolStripMenuItem1.DropDownItems.AddRange(New ToolStripItem() {Me.NeuToolStripMenuItem, Me.ÖffnenToolStripMenuItem, Me.SpeichernToolStripMenuItem, Me.SpeichernUnterToolStripMenuItem, Me.ToolStripSeparator1, Me.DruckenToolStripMenuItem, Me.ToolStripSeparator2, Me.BeendenToolStripMenuItem})
         Me.ToolStripMenuItem1.Text = "&Datei"
         Me.NeuToolStripMenuItem.Text = "Neu"
         Me.ÖffnenToolStripMenuItem.Text = "Öffnen ..."
-        Me.SpeichernUnterToolStripMenuItem.Text = "Speichern"
-        Me.SpeichernUnterToolStripMenuItem1.Text = "Speichern unter ..."
+        Me.SpeichernToolStripMenuItem.Text = "Speichern"
+        Me.SpeichernUnterToolStripMenuItem.Text = "Speichern unter ..."
         Me.DruckenToolStripMenuItem.Text = "Drucken ..."
         Me.BeendenToolStripMenuItem.Text = "Beenden"
         Me.BearbeitenToolStripMenuItem.DropDownItems.AddRange(New ToolStripItem() {Me.RückgängigToolStripMenuItem, Me.AusschneidenToolStripMenuItem, Me.KopierenToolStripMenuItem, Me.EinfügenToolStripMenuItem})
@@ -385,14 +385,14 @@ Partial Class Form1
         Me.ToolStripMenuItem2.DropDownItems.AddRange(New ToolStripItem() {Me.HilfeToolStripMenuItem})
         Me.ToolStripMenuItem2.Text = "&?"
         Me.HilfeToolStripMenuItem.Text = "Hilfe"
-        Me.ToolStrip1.Items.AddRange(New ToolStripItem() {Me.ToolStripButtonNeu, Me.ToolStripButtonSpeichern, Me.ToolStripSeparator3, Me.Berechnen, Me.p, Me.Export, Me.ToolStripExcel})
+        Me.ToolStrip1.Items.AddRange(New ToolStripItem() {Me.ToolStripButtonNeu, Me.ToolStripButtonSpeichern, Me.ToolStripSeparator3, Me.Berechnen, Me.ToolStripButtonDrucken, Me.ToolStripPDF, Me.ToolStripExcel})
         Me.ToolStripButtonNeu.Text = "Neu"
         Me.ToolStripButtonSpeichern.Text = "Speichern"
         Me.Berechnen.Text = "Berechnen"
-        Me.p.Text = "Drucken"
-        Me.Export.Text = "PDF"
+        Me.ToolStripButtonDrucken.Text = "Drucken"
+        Me.ToolStripPDF.Text = "PDF"
         Me.ToolStripExcel.Text = "Excel"
-        Me.fff.Items.AddRange(New ToolStripItem() {Me.TTs, Me.ToolStripStatusLabel1})
+        Me.StatusStrip1.Items.AddRange(New ToolStripItem() {Me.TTs, Me.ToolStripStatusLabel1})
         Me.TTs.Spring = True
         Me.TTs.TextAlign = ContentAlignment.MiddleLeft
         Me.TabC.Controls.Add(Me.TabPage1)
@@ -892,7 +892,7 @@ Partial Class Form1
         Me.GroupBox13.Controls.Add(Me.Proz6)
         Me.GroupBox13.Controls.Add(Me.VZ6)
         Me.GroupBox13.Controls.Add(Me.Label80)
-        Me.GroupBox13.Controls.Add(Me.Hebsatzzerlegung)
+        Me.GroupBox13.Controls.Add(Me.Hebesatzzerlegung)
         Me.GroupBox13.Controls.Add(Me.Button1)
         Me.GroupBox13.Location = New Point(8, 8)
         Me.GroupBox13.Size = New Size(580, 250)
@@ -952,8 +952,8 @@ Partial Class Form1
         Me.Label80.AutoSize = True
         Me.Label80.Location = New Point(10, 215)
         Me.Label80.Text = "Hebesatz nach Zerlegung"
-        Me.Hebsatzzerlegung.Location = New Point(240, 212)
-        Me.Hebsatzzerlegung.ReadOnly = True
+        Me.Hebesatzzerlegung.Location = New Point(240, 212)
+        Me.Hebesatzzerlegung.ReadOnly = True
         Me.Button1.Location = New Point(350, 210)
         Me.Button1.Size = New Size(90, 23)
         Me.Button1.Text = "übernehmen"
@@ -994,7 +994,7 @@ Partial Class Form1
         Me.GroupBox6.Controls.Add(Me.Label96)
         Me.GroupBox6.Controls.Add(Me.GewKorrektur)
         Me.GroupBox6.Controls.Add(Me.Label95)
-        Me.GroupBox6.Controls.Add(Me.HebsatzGSE)
+        Me.GroupBox6.Controls.Add(Me.HebesatzGSE)
         Me.GroupBox6.Controls.Add(Me.Label93)
         Me.GroupBox6.Controls.Add(Me.BetGSE)
         Me.GroupBox6.Controls.Add(Me.Label94)
@@ -1023,7 +1023,7 @@ Partial Class Form1
         Me.GewKorrektur.Location = New Point(360, 74)
         Me.Label95.Location = New Point(10, 103)
         Me.Label95.Text = "Hebesatz"
-        Me.HebsatzGSE.Location = New Point(360, 100)
+        Me.HebesatzGSE.Location = New Point(360, 100)
         Me.Label93.AutoSize = True
         Me.Label93.Location = New Point(10, 129)
         Me.Label93.Text = "Beteiligung in %"
@@ -1048,7 +1048,7 @@ Partial Class Form1
         Me.GroupBox10.Controls.Add(Me.Label87)
         Me.GroupBox10.Controls.Add(Me.combo4)
         Me.GroupBox10.Controls.Add(Me.Combo11)
-        Me.GroupBox10.Controls.Add(Me.EstVErlustvortrag)
+        Me.GroupBox10.Controls.Add(Me.EstVerlustvortrag)
         Me.GroupBox10.Location = New Point(8, 376)
         Me.GroupBox10.Size = New Size(470, 130)
         Me.GroupBox10.Text = "Veranlagung"
@@ -1074,7 +1074,7 @@ Partial Class Form1
         Me.Combo11.DropDownStyle = ComboBoxStyle.DropDownList
         Me.Combo11.Items.AddRange(New Object() {"Verlustvortrag", "Verlustrücktrag"})
         Me.Combo11.Location = New Point(10, 97)
-        Me.EstVErlustvortrag.Location = New Point(360, 98)
+        Me.EstVerlustvortrag.Location = New Point(360, 98)
         Me.GroupBox7.Controls.Add(Me.Label15)
         Me.GroupBox7.Controls.Add(Me.LuF)
         Me.GroupBox7.Controls.Add(Me.Label12)
@@ -1194,7 +1194,7 @@ Partial Class Form1
         Me.EG.Visible = False
         Me.ClientSize = New Size(992, 686)
         Me.Controls.Add(Me.TabC)
-        Me.Controls.Add(Me.fff)
+        Me.Controls.Add(Me.StatusStrip1)
         Me.Controls.Add(Me.ToolStrip1)
         Me.Controls.Add(Me.MenuStrip1)
         Me.HelpProvider1.SetHelpNavigator(Me, HelpNavigator.TableOfContents)
@@ -1204,8 +1204,8 @@ Partial Class Form1
         Me.MenuStrip1.PerformLayout()
         Me.ToolStrip1.ResumeLayout(False)
         Me.ToolStrip1.PerformLayout()
-        Me.fff.ResumeLayout(False)
-        Me.fff.PerformLayout()
+        Me.StatusStrip1.ResumeLayout(False)
+        Me.StatusStrip1.PerformLayout()
         Me.TabC.ResumeLayout(False)
         Me.ResumeLayout(False)
         Me.PerformLayout()

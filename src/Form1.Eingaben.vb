@@ -103,7 +103,7 @@ Partial Public Class Form1
             SA.Value = 0
             combo2.SelectedIndex = 0
             combo3.SelectedIndex = 0
-            EstVErlustvortrag.Value = 0
+            EstVerlustvortrag.Value = 0
             Nübrige.Value = 0
             combo4.SelectedIndex = 0
             HinzuII.Value = 0
@@ -115,7 +115,7 @@ Partial Public Class Form1
             Proz6.Value = 0
             AL6.Value = 0
             VZ6.Value = 0
-            Hebsatzzerlegung.Value = 0
+            Hebesatzzerlegung.Value = 0
             K5E.Value = 0
             KorrSteuern.Value = 0
             antGewSteu.Value = 0
@@ -145,7 +145,7 @@ Partial Public Class Form1
             Combo11.SelectedIndex = 0
             GSEvorGewSt.Value = 0
             GewKorrektur.Value = 0
-            HebsatzGSE.Value = 0
+            HebesatzGSE.Value = 0
             ' BetGSE is the only numeric field that starts at a non-zero value.
             BetGSE.Value = 100
             Zinsvortrag.Value = 0
@@ -256,7 +256,7 @@ Partial Public Class Form1
             EG(77, 2) = SA.Value
             EG(78, 2) = combo2.SelectedIndex
             EG(79, 2) = combo3.SelectedIndex
-            EG(80, 2) = EstVErlustvortrag.Value
+            EG(80, 2) = EstVerlustvortrag.Value
             EG(83, 2) = Nübrige.Value
             EG(84, 2) = antGewSteu.Value
             EG(85, 2) = combo4.SelectedIndex
@@ -270,7 +270,7 @@ Partial Public Class Form1
             EG(93, 2) = combo10.SelectedIndex
             EG(94, 2) = GSEvorGewSt.Value
             EG(95, 2) = GewKorrektur.Value
-            EG(96, 2) = HebsatzGSE.Value
+            EG(96, 2) = HebesatzGSE.Value
             EG(97, 2) = BetGSE.Value
 
             ' Rows 98 and 99 record the radio choice: the chosen button gets "1" and the other
@@ -292,7 +292,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub p_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles p.Click
+    Private Sub ToolStripButtonDrucken_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonDrucken.Click
         ' Formatting must come first, because drucken prints fg as it stands.
         Druckformatierung()
         drucken()

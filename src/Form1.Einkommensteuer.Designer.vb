@@ -21,7 +21,7 @@ Partial Class Form1
     Friend WithEvents combo3 As System.Windows.Forms.ComboBox
     Friend WithEvents combo2 As System.Windows.Forms.ComboBox
     Friend WithEvents Label39 As System.Windows.Forms.Label
-    Friend WithEvents EstVErlustvortrag As C1.Win.C1Input.C1TextBox
+    Friend WithEvents EstVerlustvortrag As C1.Win.C1Input.C1TextBox
     Friend WithEvents Label41 As System.Windows.Forms.Label
     Friend WithEvents Label85 As System.Windows.Forms.Label
     Friend WithEvents KorrSteuern As C1.Win.C1Input.C1TextBox

@@ -24,7 +24,7 @@ Partial Public Class Form1
     Private Sub textboxK_lostfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Gesübrige.LostFocus, Beteiligung.LostFocus, Gesgehalt.LostFocus, GesMiete.LostFocus, GesZinsen.LostFocus
         IhrAnteil()
     End Sub
-    Private Sub textboxP_lostfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BetGSE.LostFocus, HebsatzGSE.LostFocus, GewKorrektur.LostFocus, GSEvorGewSt.LostFocus
+    Private Sub textboxP_lostfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BetGSE.LostFocus, HebesatzGSE.LostFocus, GewKorrektur.LostFocus, GSEvorGewSt.LostFocus
         GSEBerechnen()
 
 
@@ -33,7 +33,7 @@ Partial Public Class Form1
    
     ''' <summary>
     ''' Splits the municipal rate across up to five municipalities by wage share. Example: AL1 =
-    ''' 30000 at HS1 = 400 and AL2 = 10000 at HS2 = 300 give 75 % and 25 %, so Hebsatzzerlegung =
+    ''' 30000 at HS1 = 400 and AL2 = 10000 at HS2 = 300 give 75 % and 25 %, so Hebesatzzerlegung =
     ''' 300 + 75 = 375.
     ''' </summary>
     Private Sub zerlegung()
@@ -51,7 +51,7 @@ Partial Public Class Form1
             Proz4.Value = 0
             Proz5.Value = 0
             Proz6.Value = 0
-            Hebsatzzerlegung.Value = 0
+            Hebesatzzerlegung.Value = 0
             ALrunden(AL1.Value)
             ALrunden(AL2.Value)
             ALrunden(AL3.Value)
@@ -102,7 +102,7 @@ Partial Public Class Form1
                 GewerbesteuerZerlegung = GewerbesteuerZerlegung + (HS3.Value * Proz3.Value / 100)
                 GewerbesteuerZerlegung = GewerbesteuerZerlegung + (HS4.Value * Proz4.Value / 100)
                 GewerbesteuerZerlegung = GewerbesteuerZerlegung + (HS5.Value * Proz5.Value / 100)
-                Hebsatzzerlegung.Value = GewerbesteuerZerlegung
+                Hebesatzzerlegung.Value = GewerbesteuerZerlegung
 
 
             End If
@@ -396,8 +396,8 @@ Partial Public Class Form1
             If Afa.Text = "" Then
                 Afa.Value = 0
             End If
-            If EstVErlustvortrag.Text = "" Then
-                EstVErlustvortrag.Value = 0
+            If EstVerlustvortrag.Text = "" Then
+                EstVerlustvortrag.Value = 0
             End If
             If DivÜbrige.Text = "" Then
                 DivÜbrige.Value = 0
@@ -597,8 +597,8 @@ Partial Public Class Form1
             If GewKorrektur.Text = "" Then
                 GewKorrektur.Value = 0
             End If
-            If HebsatzGSE.Text = "" Then
-                HebsatzGSE.Value = 0
+            If HebesatzGSE.Text = "" Then
+                HebesatzGSE.Value = 0
             End If
             ' BetGSE is the one field whose blank default is 100 rather than 0.
             If BetGSE.Text = "" Then
@@ -641,7 +641,7 @@ Partial Public Class Form1
     ''' Copies the split rate to the main tab's Hebesatz and switches back to that tab.
     ''' </summary>
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
-        Hebesatz.Value = Hebsatzzerlegung.Value
+        Hebesatz.Value = Hebesatzzerlegung.Value
         TabC.SelectedIndex = 0
     End Sub
 

@@ -122,7 +122,7 @@ Partial Public Class Form1
                 combo3.SelectedIndex = CByte(EG.Item(79, 2))
                 'thes.Gewinn für RL
 
-                If EG.Item(80, 2) <> "" Then EstVErlustvortrag.Value = EG.Item(80, 2)
+                If EG.Item(80, 2) <> "" Then EstVerlustvortrag.Value = EG.Item(80, 2)
 
                 If EG.Item(83, 2) <> "" Then Nübrige.Value = EG.Item(83, 2)
                 If EG.Item(84, 2) <> "" Then antGewSteu.Value = EG.Item(84, 2)
@@ -142,7 +142,7 @@ Partial Public Class Form1
 
                 If EG.Item(94, 2) <> "" Then GSEvorGewSt.Value = EG.Item(94, 2)
                 If EG.Item(95, 2) <> "" Then GewKorrektur.Value = EG.Item(95, 2)
-                If EG.Item(96, 2) <> "" Then HebsatzGSE.Value = EG.Item(96, 2)
+                If EG.Item(96, 2) <> "" Then HebesatzGSE.Value = EG.Item(96, 2)
                 If EG.Item(97, 2) <> "" Then BetGSE.Value = EG.Item(97, 2)
 
                 ' Only whether the cell is non-empty matters, not what it contains. An empty cell

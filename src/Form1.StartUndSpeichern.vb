@@ -124,7 +124,7 @@ Partial Public Class Form1
             ToolTip1.SetToolTip(Combo11, "Verlustvortrag: Geben Sie den Verlustvortrag aus dem vorangegangenen Kalenderjahr ein." & Chr(13) & _
                 "Verlustrücktrag: Geben Sie den negativen Gesamtbetrag der Einkünfte aus dem Folgejahr ein." & Chr(13) & Chr(13) & _
                 "Das Programm berücksichtigt automatisch die Begrenzung der Verrechnung von Verlustvor- bzw. Verlustrückträgen.")
-            ToolTip1.SetToolTip(EstVErlustvortrag, "Verlustvortrag: Geben Sie den Verlustvortrag aus dem vorangegangenen Kalenderjahr ein." & Chr(13) & _
+            ToolTip1.SetToolTip(EstVerlustvortrag, "Verlustvortrag: Geben Sie den Verlustvortrag aus dem vorangegangenen Kalenderjahr ein." & Chr(13) & _
                 "Verlustrücktrag: Geben Sie den negativen Gesamtbetrag der Einkünfte aus dem Folgejahr ein." & Chr(13) & Chr(13) & _
                 "Das Programm berücksichtigt automatisch die Begrenzung der Verrechnung von Verlustvor- bzw. Verlustrückträgen.")
 
@@ -202,14 +202,13 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' This item calls speichern, not speichernunter. It writes to the current file and asks for a
-    ''' name only when none is set yet.
+    ''' Writes to the current file and asks for a name only when none is set yet.
     ''' </summary>
-    Private Sub SpeichernUnterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernUnterToolStripMenuItem.Click
+    Private Sub SpeichernToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernToolStripMenuItem.Click
         speichern()
     End Sub
 
-    Private Sub SpeichernUnterToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernUnterToolStripMenuItem1.Click
+    Private Sub SpeichernUnterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernUnterToolStripMenuItem.Click
         speichernunter()
     End Sub
 

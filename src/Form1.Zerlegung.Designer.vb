@@ -16,7 +16,7 @@ Partial Class Form1
     Friend WithEvents Label71 As System.Windows.Forms.Label
     Friend WithEvents TabPage8 As System.Windows.Forms.TabPage
     Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
-    Friend WithEvents Hebsatzzerlegung As C1.Win.C1Input.C1TextBox
+    Friend WithEvents Hebesatzzerlegung As C1.Win.C1Input.C1TextBox
     Friend WithEvents HS1 As C1.Win.C1Input.C1TextBox
     Friend WithEvents Label32 As System.Windows.Forms.Label
     Friend WithEvents Proz6 As C1.Win.C1Input.C1TextBox

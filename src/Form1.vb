@@ -65,7 +65,7 @@ Partial Public Class Form1
     Friend WithEvents Label93 As System.Windows.Forms.Label
     Friend WithEvents Label94 As System.Windows.Forms.Label
     Friend WithEvents combo10 As System.Windows.Forms.ComboBox
-    Friend WithEvents HebsatzGSE As C1.Win.C1Input.C1TextBox
+    Friend WithEvents HebesatzGSE As C1.Win.C1Input.C1TextBox
     Friend WithEvents Label95 As System.Windows.Forms.Label
     Friend WithEvents GewKorrektur As C1.Win.C1Input.C1TextBox
     Friend WithEvents Label96 As System.Windows.Forms.Label
@@ -77,7 +77,7 @@ Partial Public Class Form1
     ''' </summary>
     Friend WithEvents C1PdfDocument1 As C1.C1Pdf.C1PdfDocument
     Friend WithEvents ToolStripExcel As System.Windows.Forms.ToolStripButton
-    Friend WithEvents Export As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripPDF As System.Windows.Forms.ToolStripButton
     Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
     Friend WithEvents EBITDA_Vortrag As C1.Win.C1Input.C1TextBox
     Friend WithEvents Zinsvortrag As C1.Win.C1Input.C1TextBox

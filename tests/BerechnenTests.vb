@@ -144,7 +144,7 @@ Public Class BerechnenTests
             Sub(f)
                 f.combo1.SelectedIndex = 8
                 f.Nübrige.Value = 3000000
-                f.EstVErlustvortrag.Value = 2500000
+                f.EstVerlustvortrag.Value = 2500000
                 Rechnen(f)
                 ' Vortrag: 1,000,000 + 60 % of 2,000,000 = 2,200,000; zvE 800,000; 300,000 left.
                 Assert.Equal("- Verlustvortrag", Zelle(f, 10, 1))
@@ -164,7 +164,7 @@ Public Class BerechnenTests
                 ' A negative Summe uses nothing and adds to the Vortrag: 50,000 + 100,000.
                 f.Combo11.SelectedIndex = 0
                 f.Nübrige.Value = -100000
-                f.EstVErlustvortrag.Value = 50000
+                f.EstVerlustvortrag.Value = 50000
                 Rechnen(f)
                 Assert.Equal(B(0), Zelle(f, 10, 2))
                 Assert.Equal(B(0), Zelle(f, 12, 2))

@@ -47,7 +47,7 @@ Public Class ProgrammTests
                 f.combo2.SelectedIndex = 1
                 f.SaveFileDialog1.FileName = Datei
                 DialogSchließen()
-                f.SpeichernUnterToolStripMenuItem1.PerformClick()
+                f.SpeichernUnterToolStripMenuItem.PerformClick()
                 Assert.True(File.Exists(Datei))
                 Assert.False(CBool(Feld(f, "datenänderung")))
 
@@ -167,7 +167,7 @@ Public Class ProgrammTests
         MitFormular(
             Sub(f)
                 f.GSEvorGewSt.Value = 100000
-                f.HebsatzGSE.Value = 400
+                f.HebesatzGSE.Value = 400
                 f.BetGSE.Value = 25
                 ' 2007: the tax is its own expense: Ertrag 91,420 -> 91,400, less 24,500 = 66,900;
                 ' Staffel 1,200 on 48,000 + 5 % of 18,900 = 2,145; tax 8,580.
@@ -190,7 +190,7 @@ Public Class ProgrammTests
                 Dim Seiten = 0
                 AddHandler f.fg.PrintParameters.PrintDocument.PrintPage, Sub(s, e) Seiten += 1
                 DialogSchließen()
-                f.p.PerformClick()
+                f.ToolStripButtonDrucken.PerformClick()
                 Assert.True(Seiten > 0)
                 Assert.Equal("Personengesellschaften", f.fg.PrintParameters.PrintDocument.DocumentName)
             End Sub)
@@ -207,7 +207,7 @@ Public Class ProgrammTests
                 f.fg(30, 5) = Format(1234.5, "#,##0.00")
                 appdatapath = Ordner
                 Excel_Speicherort = Path.Combine(Ordner, "Ergebnis.xls")
-                f.Export.PerformClick()
+                f.ToolStripPDF.PerformClick()
                 f.ToolStripExcel.PerformClick()
             End Sub)
         appdatapath = Vorher
