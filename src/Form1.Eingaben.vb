@@ -11,9 +11,9 @@ Partial Public Class Form1
     ''' Any switch between rb3 and rb4 counts as an input change. fg and combo5 are hidden so no
     ''' result from before the switch stays on screen.
     ''' </summary>
-    Private Sub radiobuttonB_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rb3.Click, rb4.Click
+    Private Sub radiobutton_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rb3.Click, rb4.Click
 
-        radioauswahl2()
+        radioauswahl()
         datenänderung = True
         fg.Visible = False
         combo5.Visible = False
@@ -25,7 +25,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Resets every input to its start value. Setting rb3.Checked in code does not raise Click, so
-    ''' radiobuttonB_click does not run here and datenänderung stays False after the reset.
+    ''' radiobutton_click does not run here and datenänderung stays False after the reset.
     ''' </summary>
     Private Sub neu()
         GroupBox1.Focus()
@@ -153,7 +153,7 @@ Partial Public Class Form1
 
             rb3.Checked = True
 
-            radioauswahl2()
+            radioauswahl()
             TTs.Text = ""
 
             fg.Visible = False
@@ -427,7 +427,7 @@ Partial Public Class Form1
                 Label20.Text = "(übrige) Einnahmen Kapitalvermögen (Tarifbesteuerung)"
             End If
             ' For 2008 only rb4 can be chosen, and it is checked. Setting Checked here does not
-            ' raise Click, so radiobuttonB_click and radioauswahl2 do not run for this switch.
+            ' raise Click, so radiobutton_click and radioauswahl do not run for this switch.
             If Val(Str(combo1.Text)) = 2008 Then
                 rb3.Enabled = False
                 rb4.Enabled = True
@@ -464,7 +464,7 @@ Partial Public Class Form1
                 Steuerkorrektur()
             Else
                 If TabC.SelectedIndex = 3 Then
-                    hinzurechnungA()
+                    Hinzurechnen()
 
                 Else
                     If TabC.SelectedIndex = 4 Then

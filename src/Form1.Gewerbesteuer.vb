@@ -11,20 +11,20 @@ Partial Public Class Form1
     ''' Any change to wages, rates or VZ values recalculates the split as soon as the field loses
     ''' focus.
     ''' </summary>
-    Private Sub textbox_lostfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AL1.LostFocus, AL2.LostFocus, AL3.LostFocus, AL4.LostFocus, AL5.LostFocus, HS1.LostFocus, HS2.LostFocus, HS3.LostFocus, HS4.LostFocus, HS5.LostFocus, VZ1.LostFocus, VZ2.LostFocus, VZ3.LostFocus, VZ4.LostFocus, VZ5.LostFocus
+    Private Sub Zerlegung_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AL1.LostFocus, AL2.LostFocus, AL3.LostFocus, AL4.LostFocus, AL5.LostFocus, HS1.LostFocus, HS2.LostFocus, HS3.LostFocus, HS4.LostFocus, HS5.LostFocus, VZ1.LostFocus, VZ2.LostFocus, VZ3.LostFocus, VZ4.LostFocus, VZ5.LostFocus
         zerlegung()
     End Sub
-    Private Sub textboxF_lostfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GewStbis2007.LostFocus, GewStab2008.LostFocus, GewStVz.LostFocus
+    Private Sub Steuerkorrektur_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GewStbis2007.LostFocus, GewStab2008.LostFocus, GewStVz.LostFocus
         Steuerkorrektur()
     End Sub
     ''' <summary>
-    ''' GesMiete, GesZinsen and Gesgehalt are also handled by textbox_lostfocusD, so leaving one of
+    ''' GesMiete, GesZinsen and Gesgehalt are also handled by Einkünfte_LostFocus, so leaving one of
     ''' them runs both handlers.
     ''' </summary>
-    Private Sub textboxK_lostfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Gesübrige.LostFocus, Beteiligung.LostFocus, Gesgehalt.LostFocus, GesMiete.LostFocus, GesZinsen.LostFocus
+    Private Sub IhrAnteil_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Gesübrige.LostFocus, Beteiligung.LostFocus, Gesgehalt.LostFocus, GesMiete.LostFocus, GesZinsen.LostFocus
         IhrAnteil()
     End Sub
-    Private Sub textboxP_lostfocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BetGSE.LostFocus, HebesatzGSE.LostFocus, GewKorrektur.LostFocus, GSEvorGewSt.LostFocus
+    Private Sub GSE_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BetGSE.LostFocus, HebesatzGSE.LostFocus, GewKorrektur.LostFocus, GSEvorGewSt.LostFocus
         GSEBerechnen()
 
 
@@ -122,7 +122,7 @@ Partial Public Class Form1
         Arbeitslohn = Int(CDbl(Arbeitslohn) / 1000) * 1000
     End Sub
 
-    Private Sub hinzurechnungA()
+    Private Sub Hinzurechnen()
         Try
             leeren()
             If Val(Str(combo1.Text)) >= 2008 Then
@@ -220,15 +220,15 @@ Partial Public Class Form1
     ''' K1 and K5 are raw inputs converted in Kürzen; the other fields here are entered as final
     ''' amounts.
     ''' </summary>
-    Private Sub textbox_lostfocusC(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles K1.LostFocus, K2E.LostFocus, K3E.LostFocus, K4E.LostFocus, K7E.LostFocus, K8E.LostFocus, K5.LostFocus
+    Private Sub Kürzen_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles K1.LostFocus, K2E.LostFocus, K3E.LostFocus, K4E.LostFocus, K7E.LostFocus, K8E.LostFocus, K5.LostFocus
         Kürzen()
     End Sub
 
-    Private Sub textbox_lostfocusB(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles H8E.LostFocus, sonstigeHinzu.LostFocus, H1.LostFocus, H2.LostFocus, H3.LostFocus, H4.LostFocus, H5.LostFocus, H6.LostFocus, H7.LostFocus
-        hinzurechnungA()
+    Private Sub Hinzurechnen_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles H8E.LostFocus, sonstigeHinzu.LostFocus, H1.LostFocus, H2.LostFocus, H3.LostFocus, H4.LostFocus, H5.LostFocus, H6.LostFocus, H7.LostFocus
+        Hinzurechnen()
     End Sub
 
-    Private Sub textbox_lostfocusD(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GesMiete.LostFocus, GesZinsen.LostFocus, Gesgehalt.LostFocus
+    Private Sub Einkünfte_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GesMiete.LostFocus, GesZinsen.LostFocus, Gesgehalt.LostFocus
         Einkünfteübernehmen()
     End Sub
     Private Sub Einkünfteübernehmen()
@@ -619,7 +619,7 @@ Partial Public Class Form1
     ''' Only one of Zinsvortrag and EBITDA_Vortrag is editable at a time. The disabled one is zeroed
     ''' so an old entry cannot carry into a calculation.
     ''' </summary>
-    Private Sub radioauswahl2()
+    Private Sub radioauswahl()
         If rb3.Checked Then
             EBITDA_Vortrag.Value = 0
             Zinsvortrag.Enabled = True
@@ -650,7 +650,7 @@ Partial Public Class Form1
     ''' current inputs even if no LostFocus has fired since the last edit.
     ''' </summary>
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
-        hinzurechnungA()
+        Hinzurechnen()
         Hinzu.Value = HinzuII.Value
         TabC.SelectedIndex = 0
     End Sub

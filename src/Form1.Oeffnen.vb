@@ -162,7 +162,7 @@ Partial Public Class Form1
 
 
                 ' This runs only after every field and option has been filled from the file.
-                radioauswahl2()
+                radioauswahl()
                 fg.Visible = False
                 combo5.Visible = False
                 ' This is set last so that any change flag raised while the fields were being
