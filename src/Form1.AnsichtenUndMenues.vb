@@ -32,7 +32,7 @@ Partial Public Class Form1
                 fg.Width = 375
             ElseIf combo5.SelectedIndex = 1 Then
 
-                For i = (Index1 + 1) To fg.Rows.Count - 1
+                For i = (LetzteZeileAnsicht1 + 1) To fg.Rows.Count - 1
                     fg.Rows(i).Height = 0
                 Next
                 fg.Cols(1).Width = 250
@@ -46,13 +46,13 @@ Partial Public Class Form1
 
             ElseIf combo5.SelectedIndex = 2 Then
 
-                ' View 2 hides through Index1 + 1 and after index2, so the rows from Index1 + 2 to
-                ' index2 remain.
-                For i = 1 To Index1 + 1
+                ' View 2 hides through LetzteZeileAnsicht1 + 1 and after LetzteZeileAnsicht2, so the
+                ' rows from LetzteZeileAnsicht1 + 2 to LetzteZeileAnsicht2 remain.
+                For i = 1 To LetzteZeileAnsicht1 + 1
                     fg.Rows(i).Height = 0
                 Next
 
-                For i = index2 + 1 To fg.Rows.Count - 1
+                For i = LetzteZeileAnsicht2 + 1 To fg.Rows.Count - 1
                     fg.Rows(i).Height = 0
                 Next
                 fg.Cols(1).Width = 250
@@ -238,22 +238,22 @@ Partial Public Class Form1
 
     Private Sub GSEBerechnen()
         Try
-            Dim GewStSatz, GSEBasis, GSEBetrag, GSEMessbetragwert As Double
+            Dim GewSt, GSEBasis, Gewerbeertrag, Messbetrag As Double
             ' leeren runs before the calculation so no result from an earlier run survives.
             Call leeren()
             GSEBasis = GSEvorGewSt.Value + GewKorrektur.Value
             ' Year comes from combo1. For years before 2008 the trade tax is deducted from the
             ' profit before the share is taken; from 2008 it is not. Example: GSEvorGewSt 100000,
-            ' GewStSatz 14000, BetGSE 25 gives 21500 before 2008 and 25000 from 2008.
-            Call Gewsteuer1.Gewsteuer(Val(Str(combo1.Text)), 1, GSEBasis, HebesatzGSE.Value, 2, GewStSatz, 0, GSEMessbetragwert, GSEBetrag, 0, 0, 0)
+            ' GewSt 14000, BetGSE 25 gives 21500 before 2008 and 25000 from 2008.
+            Call Gewsteuer1.Gewsteuer(Val(Str(combo1.Text)), 1, GSEBasis, HebesatzGSE.Value, 2, GewSt, 0, Messbetrag, Gewerbeertrag, 0, 0, 0)
             If CDbl(combo1.Text) < 2008 Then
-                GSE.Value = ((GSEvorGewSt.Value - GewStSatz) * BetGSE.Value) / 100
+                GSE.Value = ((GSEvorGewSt.Value - GewSt) * BetGSE.Value) / 100
             Else
                 GSE.Value = (GSEvorGewSt.Value * BetGSE.Value) / 100
             End If
             ' BetGSE is a percentage, so every share is value * BetGSE / 100.
-            GSEMessbetrag.Value = (GSEMessbetragwert * BetGSE.Value) / 100
-            antGewSteu.Value = (GewStSatz * BetGSE.Value) / 100
+            GSEMessbetrag.Value = (Messbetrag * BetGSE.Value) / 100
+            antGewSteu.Value = (GewSt * BetGSE.Value) / 100
         Catch
             TTs.Text = fehlertext
 
@@ -376,13 +376,13 @@ Partial Public Class Form1
     End Sub
 
     Private Sub BeendenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BeendenToolStripMenuItem.Click
-        Dim Anteworten As Object
+        Dim Antwort As Object
         If datenänderung = True Then
-            Anteworten = MsgBox("Nicht gespeicherte Daten gehen beim Beenden des Programms verloren." & vbCr & vbCr & "Möchten Sie Ihre Daten speichern ?", MsgBoxStyle.YesNoCancel, "Beenden")
-            If Anteworten = MsgBoxResult.Cancel Then Exit Sub
+            Antwort = MsgBox("Nicht gespeicherte Daten gehen beim Beenden des Programms verloren." & vbCr & vbCr & "Möchten Sie Ihre Daten speichern ?", MsgBoxStyle.YesNoCancel, "Beenden")
+            If Antwort = MsgBoxResult.Cancel Then Exit Sub
             ' End stops the program at once, without the form's closing events.
-            If Anteworten = MsgBoxResult.No Then End
-            If Anteworten = MsgBoxResult.Yes Then
+            If Antwort = MsgBoxResult.No Then End
+            If Antwort = MsgBoxResult.Yes Then
                 Call speichern()
                 ' If abbruch is True after speichern, the program stays open.
                 If abbruch = True Then Exit Sub

@@ -150,7 +150,7 @@ Partial Public Class Form1
             Zeilefüllen("- Sonderausgaben", SA.Value)
             Zeilefüllen("= zu versteuerndes Einkommen", zvE)
             Zeilefüllen(IIf(Vortrag, "verbleibender Verlustvortrag", "nicht ausgeglichener Verlustrücktrag"), Rest)
-            Index1 = z
+            LetzteZeileAnsicht1 = z
             z = z + 1
             fg(z, 1) = ""
             fg(z, 2) = ""
@@ -168,7 +168,7 @@ Partial Public Class Form1
             Zeilefüllen("+ Solidaritätszuschlag", Soli)
             Zeilefüllen("+ Kirchensteuer", KiSt)
             Zeilefüllen("= Steuerbelastung gesamt", Gesamt)
-            index2 = z
+            LetzteZeileAnsicht2 = z
         End If
         Return New Double() {Kapitalerträge, Summe, Abzug, zvE, ESt, AbgSt, Soli, KiSt, Gesamt}
     End Function

@@ -40,7 +40,7 @@ Partial Public Class Form1
         Try
             ' Blank fields must become 0 before any value below is read.
             leeren()
-            Dim GewerbesteuerZerlegung As Double = 0
+            Dim GewichteterHebesatz As Double = 0
             ' The total and all shares are reset first because the weighted sum below reads Proz1
             ' to Proz5 directly. A municipality whose wages dropped under 1000 would otherwise
             ' keep its old share.
@@ -96,13 +96,12 @@ Partial Public Class Form1
                     Proz5.Value = 100 * AL5.Value / AL6.Value
                 End If
                 Proz6.Value = 100
-                GewerbesteuerZerlegung = 0
-                GewerbesteuerZerlegung = GewerbesteuerZerlegung + (HS1.Value * Proz1.Value / 100)
-                GewerbesteuerZerlegung = GewerbesteuerZerlegung + (HS2.Value * Proz2.Value / 100)
-                GewerbesteuerZerlegung = GewerbesteuerZerlegung + (HS3.Value * Proz3.Value / 100)
-                GewerbesteuerZerlegung = GewerbesteuerZerlegung + (HS4.Value * Proz4.Value / 100)
-                GewerbesteuerZerlegung = GewerbesteuerZerlegung + (HS5.Value * Proz5.Value / 100)
-                Hebesatzzerlegung.Value = GewerbesteuerZerlegung
+                GewichteterHebesatz = GewichteterHebesatz + (HS1.Value * Proz1.Value / 100)
+                GewichteterHebesatz = GewichteterHebesatz + (HS2.Value * Proz2.Value / 100)
+                GewichteterHebesatz = GewichteterHebesatz + (HS3.Value * Proz3.Value / 100)
+                GewichteterHebesatz = GewichteterHebesatz + (HS4.Value * Proz4.Value / 100)
+                GewichteterHebesatz = GewichteterHebesatz + (HS5.Value * Proz5.Value / 100)
+                Hebesatzzerlegung.Value = GewichteterHebesatz
 
 
             End If
@@ -262,28 +261,26 @@ Partial Public Class Form1
                 Freigrenze = Zinsschranke_Freigrenze
                 EBITDA = Gewinn + Aufwand - Ertrag + Afa.Value
             End If
-            ' hi2 is the Nettozinsaufwand, hi3 the verrechenbares EBITDA, hi4 the deductible
-            ' interest.
-            hi2 = Aufwand + Vortrag - Ertrag
-            hi3 = Math.Max(0, Zinsschranke_Quote * EBITDA) + EBITDAVortrag
-            If hi2 < Freigrenze Then
-                hi4 = Aufwand + Vortrag
+            Nettozinsaufwand = Aufwand + Vortrag - Ertrag
+            VerrechenbaresEBITDA = Math.Max(0, Zinsschranke_Quote * EBITDA) + EBITDAVortrag
+            If Nettozinsaufwand < Freigrenze Then
+                AbziehbareZinsen = Aufwand + Vortrag
                 NeuerEBITDAVortrag = EBITDAVortrag
             Else
-                hi4 = Math.Min(Aufwand + Vortrag, Ertrag + hi3)
-                NeuerEBITDAVortrag = Math.Max(0, hi3 - hi2)
+                AbziehbareZinsen = Math.Min(Aufwand + Vortrag, Ertrag + VerrechenbaresEBITDA)
+                NeuerEBITDAVortrag = Math.Max(0, VerrechenbaresEBITDA - Nettozinsaufwand)
             End If
-            zinsschranke = Aufwand + Vortrag - hi4
+            zinsschranke = Aufwand + Vortrag - AbziehbareZinsen
             Zelle(14, 6, "Zinsaufwand", Aufwand)
             Zelle(15, 6, "+ Zinsvortrag aus Vorjahren", Vortrag)
             Zelle(16, 6, "- Zinserträge", Ertrag)
-            Zelle(17, 6, "= Nettozinsaufwand", hi2)
+            Zelle(17, 6, "= Nettozinsaufwand", Nettozinsaufwand)
             Zelle(18, 6, "Freigrenze", Freigrenze)
             Zelle(19, 6, "steuerliches EBITDA", EBITDA)
             Zelle(20, 6, "30 % des EBITDA", Math.Max(0, Zinsschranke_Quote * EBITDA))
             Zelle(21, 6, "+ EBITDA-Vortrag", EBITDAVortrag)
-            Zelle(22, 6, "= verrechenbares EBITDA", hi3)
-            Zelle(23, 6, "abziehbare Zinsaufwendungen", hi4)
+            Zelle(22, 6, "= verrechenbares EBITDA", VerrechenbaresEBITDA)
+            Zelle(23, 6, "abziehbare Zinsaufwendungen", AbziehbareZinsen)
             Zelle(24, 6, "neuer Zinsvortrag", zinsschranke)
             Zelle(25, 6, "neuer EBITDA-Vortrag", NeuerEBITDAVortrag)
             Zelle(26, 6, "+ nicht abziehbare Zinsen", zinsschranke)
@@ -623,16 +620,16 @@ Partial Public Class Form1
         If rb3.Checked Then
             EBITDA_Vortrag.Value = 0
             Zinsvortrag.Enabled = True
-            DirectCast(Zinsvortrag, TextBoxBase).ReadOnly = False
+            Zinsvortrag.ReadOnly = False
             EBITDA_Vortrag.Enabled = False
-            DirectCast(EBITDA_Vortrag, TextBoxBase).ReadOnly = True
+            EBITDA_Vortrag.ReadOnly = True
 
         Else
             Zinsvortrag.Value = 0
             Zinsvortrag.Enabled = False
-            DirectCast(Zinsvortrag, TextBoxBase).ReadOnly = True
+            Zinsvortrag.ReadOnly = True
             EBITDA_Vortrag.Enabled = True
-            DirectCast(EBITDA_Vortrag, TextBoxBase).ReadOnly = False
+            EBITDA_Vortrag.ReadOnly = False
 
         End If
     End Sub

@@ -18,8 +18,8 @@ Partial Public Class Form1
             ' branch for a folder that already exists does no harm.
             If File.Exists(appdatapath) = True Then
             Else
-                Dim dirgk As New DirectoryInfo(appdatapath)
-                dirgk.Create()
+                Dim Ordner As New DirectoryInfo(appdatapath)
+                Ordner.Create()
             End If
             Me.Text = "Personengesellschaften * steuerprogramm.example"
             ' Needed so Form1_Keydown sees key presses before the focused input control does.

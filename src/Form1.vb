@@ -108,7 +108,7 @@ Partial Public Class Form1
     ''' These start at 0, which is also a valid list or grid index. A value that was never assigned
     ''' therefore cannot be told apart from the first entry by its value alone.
     ''' </summary>
-    Dim Index1, index2, index3 As Integer
+    Dim LetzteZeileAnsicht1, LetzteZeileAnsicht2 As Integer
     ''' <summary>
     ''' Typed As Object so each can hold a value of any type. Both are Nothing until the first
     ''' assignment.
@@ -133,9 +133,9 @@ Partial Public Class Form1
     Dim zinsschranke As Double
     Dim Nutzbarer_ESt_Verlustvortrag As Double
     Dim Nutzbarer_ESt_Verlustvortrag_Alternativ As Double
-    Dim hi2 As Double
-    Dim hi3 As Double
-    Dim hi4 As Double
+    Dim Nettozinsaufwand As Double
+    Dim VerrechenbaresEBITDA As Double
+    Dim AbziehbareZinsen As Double
     Dim MaxVerlustrücktrag As Double
 
 End Class

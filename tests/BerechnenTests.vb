@@ -62,8 +62,8 @@ Public Class BerechnenTests
                 ' Views 1 and 2: zvE 136,500 - 5,000 = 131,500; 0.42 * 131,500 - 8,394.14 = 46,835;
                 ' § 35: 3.8 * 4,121.25 = 15,660.75 (under 16,485); ESt 31,174.25; Soli 5.5 % =
                 ' 1,714.58; total 32,888.83.
-                Assert.Equal(13, CInt(Feld(f, "Index1")))
-                Assert.Equal(28, CInt(Feld(f, "index2")))
+                Assert.Equal(13, CInt(Feld(f, "LetzteZeileAnsicht1")))
+                Assert.Equal(28, CInt(Feld(f, "LetzteZeileAnsicht2")))
                 Assert.Equal(B(131500), Zelle(f, 12, 2))
                 Assert.Equal(B(46835), Zelle(f, 20, 2))
                 Assert.Equal(B(15660.75), Zelle(f, 23, 2))
