@@ -5,8 +5,8 @@ Partial Public Class Form1
     Private Günstigerzeilen() As String = {"Kapitalerträge", "Summe der Einkünfte", "Verlustabzug", "zu versteuerndes Einkommen", "festzusetzende Einkommensteuer", "Abgeltungsteuer", "Solidaritätszuschlag", "Kirchensteuer", "Steuerbelastung gesamt"}
 
     ''' <summary>
-    ''' The program's main job (Berechnung.md): the partnership's profit and Gewerbesteuer, the
-    ''' partner's income and income tax in both variants, then tab 7 with view 0.
+    ''' The partnership's profit and Gewerbesteuer, the partner's income and income tax in both
+    ''' variants, then tab 7 with view 0.
     ''' </summary>
     Private Sub Berechnen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Berechnen.Click
         Try

@@ -1,7 +1,7 @@
 ''' <summary>
-''' Every tax figure that Berechnen needs, by year where it changes (Steuerdaten.md): the § 32a
-''' tariff with Splitting, Solidaritätszuschlag, Sparerfreibetrag, § 10d, § 35, § 34a, the
-''' Zinsschranke, the Abgeltungsteuer and the Kirchensteuer.
+''' Every tax figure that Berechnen needs, by year where it changes: the § 32a tariff with
+''' Splitting, Solidaritätszuschlag, Sparerfreibetrag, § 10d, § 35, § 34a, the Zinsschranke, the
+''' Abgeltungsteuer and the Kirchensteuer.
 ''' </summary>
 Public Module Steuerdaten
 

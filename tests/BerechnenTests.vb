@@ -1,6 +1,6 @@
 ''' <summary>
-''' Berechnen (tool bar) and the result grid fg, against figures worked out by hand from
-''' Berechnung.md and Steuerdaten.md. Every case starts from neu: 2016, Grundtabelle, no church tax.
+''' Berechnen (tool bar) and the result grid fg, against figures worked out by hand. Every
+''' case starts from neu: 2016, Grundtabelle, no church tax.
 ''' </summary>
 Public Class BerechnenTests
 
