@@ -97,6 +97,25 @@ Public Class ProgrammTests
         File.Delete(Datei)
     End Sub
 
+    <Fact>
+    Public Sub Änderung_der_Land_und_Forstwirtschaft_wird_bemerkt_und_blendet_das_Ergebnis_aus()
+        MitFormular(
+            Sub(f)
+                f.Activate()
+                f.Berechnen.PerformClick()
+                f.TabC.SelectedIndex = 6
+                Application.DoEvents()
+                f.LuF.Focus()
+                f.LuF.Text = "15000"
+                f.SA.Focus()
+                Application.DoEvents()
+                Assert.True(CBool(Feld(f, "datenänderung")))
+                f.TabC.SelectedIndex = 7
+                Application.DoEvents()
+                Assert.False(f.fg.Visible)
+            End Sub)
+    End Sub
+
     Private Shared Sub Warten()
         For i = 1 To 20
             Threading.Thread.Sleep(20)
