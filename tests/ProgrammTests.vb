@@ -116,6 +116,22 @@ Public Class ProgrammTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Änderung_der_Beteiligung_weiterer_Gewerbebetriebe_wird_am_eigenen_alten_Wert_gemessen()
+        MitFormular(
+            Sub(f)
+                f.Activate()
+                f.TabC.SelectedIndex = 6
+                Application.DoEvents()
+                f.LuF.Focus()
+                f.BetGSE.Focus()
+                f.BetGSE.Text = f.LuF.Text
+                f.SA.Focus()
+                Application.DoEvents()
+                Assert.True(CBool(Feld(f, "datenänderung")))
+            End Sub)
+    End Sub
+
     Private Shared Sub Warten()
         For i = 1 To 20
             Threading.Thread.Sleep(20)
